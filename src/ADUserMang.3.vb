@@ -87,7 +87,7 @@ Partial Public Class ADUserMang
         mQuery = "Select * from ADUsers where userid='" & userid.Text & "' "
         iRecs = GetData(dsnCompType, dsnCompStr, mQuery)
         If iRecs.Rows.Count <= 0 Then
-            mQuery = "Insert Into ADUsers(userid,wiscancel) "
+            mQuery = "Insert Into ADUsers(userid,iscancel) "
             mQuery = mQuery & "values('" & userid.Text & "',0) "
             sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(sErrMessage)) > 0 Then

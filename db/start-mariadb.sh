@@ -1,12 +1,11 @@
 #!/usr/bin/env bash
-# Starts a private MariaDB server for the User Profile component on 127.0.0.1 (port
-# ADUSER_DB_PORT, 3307 unless set) with its own data folder and lower_case_table_names=1, then
-# creates the database aduser from schema.sql and seed.sql and the account aduser/aduser.
-# Does nothing when the server already answers.
+# Starts a private MariaDB server for the User Profile component on 127.0.0.1:3307 with its own
+# data folder and lower_case_table_names=1, then creates the database aduser from schema.sql and
+# seed.sql and the account aduser/aduser. Does nothing when the server already answers.
 set -eu
 here=$(cd "$(dirname "$0")" && pwd)
-port=${ADUSER_DB_PORT:-3307}
-data=${ADUSER_DB_DIR:-/tmp/aduser-mariadb}
+port=3307
+data=/tmp/aduser-mariadb
 sock=$data/mariadb.sock
 me=$(id -un)
 if mariadb-admin --protocol=tcp -h127.0.0.1 -P"$port" -uaduser -paduser ping >/dev/null 2>&1; then

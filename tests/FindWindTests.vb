@@ -1,0 +1,44 @@
+''' <summary>
+''' The Find button of the screen, with the finder dialog driven as a user would.
+''' </summary>
+Public Class FindWindTests
+
+    Private Shared Sub PressEnter(ByVal target As Control)
+        Dim keyDown As Message = Message.Create(target.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+        target.PreProcessMessage(keyDown)
+    End Sub
+
+    <Fact>
+    Public Sub TypingNarrowsTheListAndEnterLoadsThePickedUser()
+        ResetDb(TwoUsers)
+        Dim listed, narrowed As Integer
+        OnUiThread(Sub()
+                       Dim frm As ADUserMang = OpenScreen()
+                       WhenModal(Sub(dialog)
+                                     Dim finder As FindWind = dialog
+                                     Assert.Equal("Find : Users", finder.Text)
+                                     listed = finder.DataGridView1.Rows.Count
+                                     finder.FindText.Text = "bro"
+                                     narrowed = finder.DataGridView1.Rows.Count
+                                     PressEnter(finder.FindText)
+                                 End Sub, Sub() frm.cmdFind.PerformClick())
+                       Assert.Equal("BOB", frm.userid.Text)
+                       Assert.Equal("Bob Brown", frm.username.Text)
+                       Assert.Equal(1, MenuRow(frm, "0200").Cells("alowprnt").Value)
+                   End Sub)
+        Assert.Equal(3, listed)
+        Assert.Equal(1, narrowed)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWithoutAPickKeepsTheUserShown()
+        ResetDb(TwoUsers)
+        OnUiThread(Sub()
+                       Dim frm As ADUserMang = OpenScreen()
+                       WhenModal(Sub(dialog) dialog.Close(), Sub() frm.cmdFind.PerformClick())
+                       Assert.Equal("CAROL", frm.userid.Text)
+                       Assert.Equal("Carol White", frm.username.Text)
+                   End Sub)
+    End Sub
+
+End Class

@@ -26,7 +26,7 @@ Public Class CalendarEditingControl
     End Property
 
     Public Function GetEditingControlFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
-        Return Me.Value.ToShortDateString()
+        Return EditingControlFormattedValue
     End Function
 
     Public Sub ApplyCellStyleToEditingControl(ByVal dataGridViewCellStyle As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl

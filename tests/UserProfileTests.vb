@@ -163,4 +163,38 @@ Public Class UserProfileTests
         Assert.Equal("ADMIN", user("inactuser"))
     End Sub
 
+    <Fact>
+    Public Sub SalesPersonTickedOnNewStoresTheChosenCode()
+        ResetDb()
+        OnUiThread(Sub()
+                       Dim frm As ADUserMang = OpenScreen()
+                       frm.cmdNew.PerformClick()
+                       frm.userid.Text = "SALLY"
+                       frm.username.Text = "Sally Seller"
+                       frm.userpwd.Text = "secret"
+                       frm.SalesPers.Checked = True
+                       Assert.True(frm.sperdesc.Enabled)
+                       frm.cmdSav.PerformClick()
+                   End Sub)
+        Dim user As DataRow = Rows("select salespers,spercode,sperdesc from adusers where userid='SALLY'").Rows(0)
+        Assert.Equal(1, user("salespers"))
+        Assert.Equal("30001", user("spercode"))
+        Assert.Equal("John Smith", user("sperdesc"))
+    End Sub
+
+    <Fact>
+    Public Sub EnterInATextBoxIsTakenAndCloseClosesTheScreen()
+        ResetDb()
+        OnUiThread(Sub()
+                       Dim frm As ADUserMang = OpenScreen()
+                       frm.cmdNew.PerformClick()
+                       frm.ActiveControl = frm.userid
+                       Dim keyDown As Message = Message.Create(frm.userid.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+                       Assert.True(frm.userid.PreProcessMessage(keyDown))
+                       frm.cmdExt.PerformClick()
+                       Assert.True(frm.IsDisposed)
+                       Assert.DoesNotContain(frm, Application.OpenForms.Cast(Of Form)())
+                   End Sub)
+    End Sub
+
 End Class

@@ -69,10 +69,12 @@ Module ADModule
         mQuery = mQuery & "'" & Replace(MComponentVers, "'", "''") & "',"
         mQuery = mQuery & "'" & mhostName & "',"
         mQuery = mQuery & "'" & ipAdr & "',"
+        mQuery = mQuery & "'" & Replace(globalIP, "'", "''") & "',null,null,"
         mQuery = mQuery & "0,'','','" & Replace(sUserId, "'", "''") & "','" & GetTodayDTTM() & "',"
         mQuery = mQuery & "'" & Replace(sUserId, "'", "''") & "','" & GetTodayDTTM() & "'"
 
         mQuery = mQuery & ") "
+        Exec_SQL(dsnCompType, dsnCompStr, mQuery)
     End Sub
 
     Public Function Get_MenuAuth_Desc(ByVal mTagName As String) As DataTable

@@ -195,7 +195,7 @@ Partial Public Class ADUserMang
         mQuery = mQuery & "and (a.notshow is null or a.notshow<=0) and (a.submenu is not null and a.submenu>=1) "
         mQuery = mQuery & "and not exists(select 1 from aduserauth x where x.userid='" & userid.Text & "' and x.menuid=a.menuid) "
         mQuery = mQuery & "and exists(select 1 from aduserauth x where x.userid='" & userid.Text & "' and left(x.menuid,2)=left(a.menuid,2)) "
-        mErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
+        sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
         If Len(Trim(sErrMessage)) > 0 Then
             MsgBox(sErrMessage)
             Return

@@ -185,7 +185,7 @@ Partial Public Class ADUserMang
 
     ''' <summary>
     ''' Lists every visible top-level menu once. The first half holds this user's granted rows, and
-    ''' the second half adds all-zero rows for menus the user has no aduserauth row for.
+    ''' the second half adds all-zero rows for menus the user has no live aduserauth row for.
     ''' </summary>
     Private Sub PopulateDataGridView()
         SetupGridView()
@@ -196,6 +196,7 @@ Partial Public Class ADUserMang
         mQuery = mQuery + "from (aduserauth a inner join admenu b on b.menuid=a.menuid) "
         ' A null or non-positive flag counts as not cancelled, not a submenu, and not hidden.
         mQuery = mQuery + "where (a.iscancel is null or a.iscancel<=0) "
+        mQuery = mQuery + "and (b.iscancel is null or b.iscancel<=0) "
         mQuery = mQuery + "and (b.submenu is null or b.submenu<=0) "
         mQuery = mQuery + "and (b.notshow is null or b.notshow<=0) "
         ' Doubling quotes keeps the id inside the SQL literal, so ab'c becomes 'ab''c'.
@@ -207,9 +208,8 @@ Partial Public Class ADUserMang
         mQuery = mQuery + "and (a.submenu is null or a.submenu<=0) "
         mQuery = mQuery + "and (a.notshow is null or a.notshow<=0) "
         ' The id appears twice in this query and needs the same escaping here. The not exists test
-        ' ignores iscancel, so a menu whose only rows for this user are cancelled passes neither
-        ' half and is not listed.
-        mQuery = mQuery + "and not exists(select 1 from aduserauth x where x.menuid=a.menuid and x.userid='" & Replace(userid.Text, "'", "''") & "') "
+        ' skips cancelled rows, so a menu whose only rows for this user are cancelled is listed here.
+        mQuery = mQuery + "and not exists(select 1 from aduserauth x where x.menuid=a.menuid and (x.iscancel is null or x.iscancel<=0) and x.userid='" & Replace(userid.Text, "'", "''") & "') "
         mQuery = mQuery + ") dt "
         ' Sorts by menuid. Distinct only collapses duplicate rows whose flags are all identical.
         mQuery = mQuery + "order by 1 "
@@ -340,6 +340,7 @@ Partial Public Class ADUserMang
         With htmlrpt
             .WebBrowser1.DocumentText = htmlstr
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     ''' <summary>

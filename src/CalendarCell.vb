@@ -14,7 +14,7 @@ Public Class CalendarCell
         Dim ctl As CalendarEditingControl = CType(DataGridView.EditingControl, CalendarEditingControl)
 
         ' An empty cell opens at DefaultNewRowValue, the current date and time.
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
             ctl.Value = CDate(Me.DefaultNewRowValue)
         Else
             ctl.Value = CDate(Me.Value)

@@ -17,7 +17,7 @@ Public Class CalendarColumn
         End Get
         Set(ByVal value As DataGridViewCell)
             ' Ensure that the cell used for the template is a CalendarCell.
-            If value IsNot Nothing AndAlso Not value.[GetType]().IsAssignableFrom(GetType(CalendarCell)) Then
+            If value IsNot Nothing AndAlso Not GetType(CalendarCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a CalendarCell")
             End If
             MyBase.CellTemplate = value

@@ -119,11 +119,11 @@ Module CommModule
 
         If (UCase(m_string).Contains(UCase(m_elementfm))) Then
             mstart = 0
-            mstart = m_string.ToUpper.IndexOf(m_elementfm)
+            mstart = m_string.ToUpper.IndexOf(UCase(m_elementfm))
             mstart = mstart + Len(m_elementfm) + 1
 
             mend = 0
-            mend = m_string.ToUpper.IndexOf(m_elementto)
+            mend = m_string.ToUpper.IndexOf(UCase(m_elementto))
 
             '//Extract Length of Required Element.....
             mlength = 0

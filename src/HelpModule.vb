@@ -97,7 +97,7 @@ Module HelpModule
                 sHelpCond1 = "(iscancel is null or iscancel<=0) and (inactive is null or inactive<=0) "
                 ' Only detail accounts (ctrldetl=2) of the three listed account types are
                 ' offered. Inactive accounts are excluded the same way as cancelled ones.
-                sHelpCond1 += "and ctrldetl=2 and accttype in('ACCOUNTS RECEIVABLE','CUSTOMERS','PARTIES') "
+                sHelpCond1 += "and ctrldetl=2 and accttype in('ACCOUNTS RECEIVABLES','CUSTOMERS','PARTIES') "
                 ' sBranCode is inserted without quotes, so it must already be a literal that
                 ' brancode accepts as it stands. This is true for every branch-filtered lookup
                 ' below.
@@ -257,6 +257,7 @@ Module HelpModule
         If sHelpExst = True Then
             helpForm = New FindWind
             helpForm.ShowDialog()
+            helpForm.Dispose()
         End If
         RetValu = sHelpSele
         ' sHelpSele is True only when a value was picked in the dialog. Otherwise the caller's

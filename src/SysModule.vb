@@ -76,7 +76,8 @@ Module SysModule
         mQuery = "Select * from adsetup "
         tgtds = GetData(dsnCompType, dsnCompStr, mQuery)
         ' Only the first adsetup row is read. With no rows or a null componentpath,
-        ' sComponentPath keeps its empty start value.
+        ' sComponentPath stays empty.
+        sComponentPath = ""
         If tgtds.Rows.Count > 0 Then
             If IsDBNull(tgtds.Rows(0)("componentpath")) = True Then
             Else

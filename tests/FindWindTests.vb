@@ -41,4 +41,19 @@ Public Class FindWindTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PartyLookupListsReceivableAccounts()
+        ResetDb("alter table glaccts add inactive int, add brancode int;" &
+                "insert into glaccts(acctcode,acctdesc,accttype,ctrldetl,iscancel,brancode) values('11001','Acme Stores','ACCOUNTS RECEIVABLES',2,0,1);")
+        Dim listed As Integer
+        OnUiThread(Sub()
+                       OpenScreen()
+                       WhenModal(Sub(dialog)
+                                     listed = CType(dialog, FindWind).DataGridView1.Rows.Count
+                                     dialog.Close()
+                                 End Sub, Sub() HelpModule.HelpShow("prtycode", "", "", ""))
+                   End Sub)
+        Assert.Equal(1, listed)
+    End Sub
+
 End Class

@@ -17,6 +17,11 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TagMarkersAreFoundWhateverTheirCase()
+        Assert.Equal("ADMIN", CommModule.GetElement("<CID>1</CID><UID>ADMIN</UID>", "<uid>", "</uid>"))
+    End Sub
+
+    <Fact>
     Public Sub CallObjectReturnsTheErrorsRaisedWhileOpening()
         ResetDb()
         OnUiThread(Sub()

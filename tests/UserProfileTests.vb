@@ -22,6 +22,17 @@ Public Class UserProfileTests
     End Sub
 
     <Fact>
+    Public Sub MenuWhoseOnlyRightIsCancelledIsListedUngranted()
+        ResetDb(TwoUsers & "update aduserauth set iscancel=1 where userid='BOB';")
+        OnUiThread(Sub()
+                       Dim frm As ADUserMang = OpenScreen()
+                       frm.cmdPrev.PerformClick()
+                       Assert.Equal("BOB", frm.userid.Text)
+                       Assert.Equal(0, MenuRow(frm, "0200").Cells("alowview").Value)
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewUserIsSavedWithRightsBranchAndDashboards()
         ResetDb()
         OnUiThread(Sub()

@@ -24,7 +24,7 @@ Partial Public Class ADUserMang
         End If
     End Sub
 
-    Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
+    Private Sub cmdNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
         If AddMode = vbEmpty Then
             AddMode = vbNull
             CurRec = vbEmpty
@@ -43,7 +43,7 @@ Partial Public Class ADUserMang
 
     Private Sub cmdsav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSav.Click
         Dim iRecs As DataTable
-        Dim mType As String
+        Dim mInsertSql As String
         Dim mAdd, mCheck, mEdit, mDel, mPrint, mView, mExport, mEmail, mApprove As Integer
         Dim impMode As Object
         Dim impModule As Object
@@ -137,7 +137,7 @@ Partial Public Class ADUserMang
             MsgBox(mErrMessage)
             Return
         End If
-        mType = ""
+        mInsertSql = ""
         For mPos As Integer = 0 To DataGridView1.Rows.Count - 1
             If IsDBNull(DataGridView1.Rows(mPos).Cells("menuid")) = True Then Continue For
             mView = 0 : mAdd = 0 : mEdit = 0 : mDel = 0 : mPrint = 0
@@ -168,19 +168,19 @@ Partial Public Class ADUserMang
             End If
             If mView + mAdd + mEdit + mDel + mPrint + mCheck + mExport + mEmail + mApprove <= 0 Then Continue For
 
-            mType = ""
-            mType = mType & "Insert Into aduserauth(userid,menuid,"
-            mType = mType & "alowview,alowadd,alowedt,alowdel,alowprnt,alowchck,alowexport,alowemail,alowapprove,"
-            mType = mType & "iscancel,updtuser,updtdttm) "
-            mType = mType & "values('" & userid.Text & "',"
-            mType = mType & "'" & DataGridView1.Rows(mPos).Cells("menuid").Value & "',"
-            mType = mType & mView & "," & mAdd & "," & mEdit & "," & mDel & "," & mPrint & "," & mCheck & ","
-            mType = mType & mExport & "," & mEmail & "," & mApprove & "," & "0,'" & sUserId & "','" & GetTodayDTTM() & "'"
-            mType = mType & ")"
+            mInsertSql = ""
+            mInsertSql = mInsertSql & "Insert Into aduserauth(userid,menuid,"
+            mInsertSql = mInsertSql & "alowview,alowadd,alowedt,alowdel,alowprnt,alowchck,alowexport,alowemail,alowapprove,"
+            mInsertSql = mInsertSql & "iscancel,updtuser,updtdttm) "
+            mInsertSql = mInsertSql & "values('" & userid.Text & "',"
+            mInsertSql = mInsertSql & "'" & DataGridView1.Rows(mPos).Cells("menuid").Value & "',"
+            mInsertSql = mInsertSql & mView & "," & mAdd & "," & mEdit & "," & mDel & "," & mPrint & "," & mCheck & ","
+            mInsertSql = mInsertSql & mExport & "," & mEmail & "," & mApprove & "," & "0,'" & sUserId & "','" & GetTodayDTTM() & "'"
+            mInsertSql = mInsertSql & ")"
 
-            If Len(Trim(mType)) <= 0 Then Continue For
+            If Len(Trim(mInsertSql)) <= 0 Then Continue For
 
-            mErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mType)
+            mErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mInsertSql)
             If Len(Trim(mErrMessage)) > 0 Then
                 misErrors = misErrors + 1
                 MsgBox(mErrMessage)
@@ -213,15 +213,15 @@ Partial Public Class ADUserMang
 
         mQuery = "update aduserdb set iscancel=1 where userid='" & Trim(userid.Text) & "' "
         sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
-        mType = ""
+        mInsertSql = ""
         If dashboardalow.Checked = True Then
             For Each dbName In DBList.CheckedItems
-                mType = mType & "insert into aduserdb(userid,dbname,iscancel) "
-                mType = mType & "values('" & Trim(userid.Text) & "','" & UCase(dbName.ToString()) & "',0);"
+                mInsertSql = mInsertSql & "insert into aduserdb(userid,dbname,iscancel) "
+                mInsertSql = mInsertSql & "values('" & Trim(userid.Text) & "','" & UCase(dbName.ToString()) & "',0);"
             Next
         End If
-        If Len(Trim(mType)) > 0 Then
-            mErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mType)
+        If Len(Trim(mInsertSql)) > 0 Then
+            mErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mInsertSql)
             If Len(Trim(mErrMessage)) > 0 Then
                 misErrors = misErrors + 1
                 MsgBox(mErrMessage)

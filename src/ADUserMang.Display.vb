@@ -40,7 +40,7 @@ Partial Public Class ADUserMang
     End Function
 
 
-    Private Sub ADUsers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ADUserMang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mTitle, mVersion As String
         mVersion = "" : mTitle = Me.GetType.Assembly.GetName.Name : mTitle = mTitle & ".dll"
         If System.IO.File.Exists(sComponentPath & "\" & mTitle) Then
@@ -120,7 +120,7 @@ Partial Public Class ADUserMang
     End Sub
     Private Sub RefrForm()
         Dim rsGet As DataTable
-        Dim mUserId As String
+        Dim mDBName As String
         Dim ii, rCnt, jj, dbsel, cnt As Integer
         If AddMode = VariantType.Empty Or AddMode = VariantType.Null And CurRec = VariantType.Empty Then
             isCancel.Visible = False : islocked.Visible = False
@@ -241,9 +241,9 @@ Partial Public Class ADUserMang
         Next
         rsGet = GetADUserDashboards(userid.Text)
         For jj = 0 To rsGet.Rows.Count - 1
-            mUserId = rsGet.Rows(jj).Item("dbname")
+            mDBName = rsGet.Rows(jj).Item("dbname")
             For ii = 0 To DBList.Items.Count - 1
-                If UCase(mUserId) = DBList.Items.Item(ii).ToString.ToUpper Then
+                If UCase(mDBName) = DBList.Items.Item(ii).ToString.ToUpper Then
                     DBList.SetItemCheckState(ii, CheckState.Checked)
                 End If
             Next ii

@@ -231,7 +231,7 @@ Partial Public Class ADUserMang
     ''' Ticks View on every listed row. AllowUserToAddRows is off, so Rows.Count has no blank new
     ''' row, and an empty grid is a no-op. Nothing is saved here.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BView.Click
+    Private Sub BView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BView.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
             ' Writing to the cell goes through the binding into dtTable.
@@ -239,28 +239,28 @@ Partial Public Class ADUserMang
         Next
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BAdd.Click
+    Private Sub BAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BAdd.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
             DataGridView1.Rows(I).Cells("alowadd").Value = 1
         Next
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BEdt.Click
+    Private Sub BEdt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BEdt.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
             DataGridView1.Rows(I).Cells("alowedt").Value = 1
         Next
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BDel.Click
+    Private Sub BDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BDel.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
             DataGridView1.Rows(I).Cells("alowdel").Value = 1
         Next
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BPrnt.Click
+    Private Sub BPrnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BPrnt.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
             DataGridView1.Rows(I).Cells("alowprnt").Value = 1
@@ -350,7 +350,7 @@ Partial Public Class ADUserMang
         Dim htmlstr As String = ""
         Dim sbhtml As New System.Text.StringBuilder()
         Dim ColList As String
-        Dim innerNoSpaceList As String
+        Dim rightAlignList As String
         sbhtml.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
         sbhtml.Append("<head>")
         sbhtml.Append("<title>")
@@ -400,10 +400,10 @@ Partial Public Class ADUserMang
         ' Membership is tested with String.Contains on the upper-cased column name. This is a
         ' substring test, so any name found inside this list also matches.
         ColList = "ROWID,MENUID,MENUDESC,ALOWVIEW,ALOWADD,ALOWEDT,ALOWDEL,ALOWPRNT,ALOWEXPORT,ALOWEMAIL,ALOWAPPROVE"
-        innerNoSpaceList = ""
+        rightAlignList = ""
         ' Cells in columns from this list are right-aligned. Other listed columns, menuid and
         ' menudesc, are left-aligned.
-        innerNoSpaceList = "ROWID,ALOWVIEW,ALOWADD,ALOWEDT,ALOWDEL,ALOWPRNT,ALOWEXPORT,ALOWEMAIL,ALOWAPPROVE"
+        rightAlignList = "ROWID,ALOWVIEW,ALOWADD,ALOWEDT,ALOWDEL,ALOWPRNT,ALOWEXPORT,ALOWEMAIL,ALOWAPPROVE"
         sbhtml.Append("<p class='ex1'>")
         sbhtml.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
         sbhtml.Append("style='border: solid 1px blue; font-size: x-small;'>")
@@ -426,7 +426,7 @@ Partial Public Class ADUserMang
             sbhtml.Append("<tr align='left' valign='top'>")
             For J = 0 To DataGridView1.Columns.Count - 1
                 If ColList.Contains(DataGridView1.Columns(J).Name.ToUpper) Then
-                    If innerNoSpaceList.Contains(DataGridView1.Columns(J).Name.ToUpper) Then
+                    If rightAlignList.Contains(DataGridView1.Columns(J).Name.ToUpper) Then
                         sbhtml.Append("<td align='right' valign='top' style='border: solid 1px blue;'>")
                         ' A null or blank value becomes a non-breaking space so the bordered cell
                         ' still renders.

@@ -44,21 +44,21 @@ Module CommModule
     End Function
 
     Public Function EncText(ByVal mtext) As String
-        Dim mdectext As String
+        Dim menctext As String
 
         Dim j As Integer
         Dim mstr As Integer
         Dim mend As Integer
 
-        mdectext = ""
+        menctext = ""
         mstr = 1
         mend = mtext.ToString.Length
 
         For j = mstr To mend
-            mdectext = mdectext & Chr(Asc(Mid(mtext, j, 1)) + 10)
+            menctext = menctext & Chr(Asc(Mid(mtext, j, 1)) + 10)
         Next j
 
-        EncText = mdectext
+        EncText = menctext
 
     End Function
 

@@ -72,16 +72,16 @@ Module SysModule
         InitComp()
         InitBranch()
 
-        Dim tgtds As DataTable
+        Dim dtSetup As DataTable
         mQuery = "Select * from adsetup "
-        tgtds = GetData(dsnCompType, dsnCompStr, mQuery)
+        dtSetup = GetData(dsnCompType, dsnCompStr, mQuery)
         ' Only the first adsetup row is read. With no rows or a null componentpath,
         ' sComponentPath stays empty.
         sComponentPath = ""
-        If tgtds.Rows.Count > 0 Then
-            If IsDBNull(tgtds.Rows(0)("componentpath")) = True Then
+        If dtSetup.Rows.Count > 0 Then
+            If IsDBNull(dtSetup.Rows(0)("componentpath")) = True Then
             Else
-                sComponentPath = Trim(tgtds.Rows(0)("componentpath"))
+                sComponentPath = Trim(dtSetup.Rows(0)("componentpath"))
             End If
         End If
 

@@ -45,8 +45,6 @@ Partial Public Class ADUserMang
         Dim iRecs As DataTable
         Dim mInsertSql As String
         Dim mAdd, mCheck, mEdit, mDel, mPrint, mView, mExport, mEmail, mApprove As Integer
-        Dim impMode As Object
-        Dim impModule As Object
 
         userid.Text = Trim(Replace(userid.Text, "'", ""))
         username.Text = Trim(Replace(username.Text, "'", ""))
@@ -60,21 +58,21 @@ Partial Public Class ADUserMang
 
         misErrors = vbEmpty
         If misErrors <= 0 And Len(Trim(userid.Text)) <= 0 Then
-            impMode = MsgBox("User Id not properly entered!", vbOKOnly, "WARNING")
+            MsgBox("User Id not properly entered!", vbOKOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(username.Text)) <= 0 Then
-            impMode = MsgBox("User Name not properly entered!", vbOKOnly, "WARNING")
+            MsgBox("User Name not properly entered!", vbOKOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(userpwd.Text)) <= 0 Then
-            impModule = MsgBox("User Password not written correctly!", vbOKOnly, "WARNING")
+            MsgBox("User Password not written correctly!", vbOKOnly, "WARNING")
             misErrors = misErrors + 1
         End If
 
         If misErrors <= 0 Then
             If SalesPers.Checked = True And Len(Trim(spercode.Text)) <= 0 Then
-                impModule = MsgBox("Invalid Sales Persons Selected, please select proper one!", vbOKOnly, "WARNING")
+                MsgBox("Invalid Sales Persons Selected, please select proper one!", vbOKOnly, "WARNING")
                 misErrors = misErrors + 1
             End If
         End If
@@ -168,8 +166,7 @@ Partial Public Class ADUserMang
             End If
             If mView + mAdd + mEdit + mDel + mPrint + mCheck + mExport + mEmail + mApprove <= 0 Then Continue For
 
-            mInsertSql = ""
-            mInsertSql = mInsertSql & "Insert Into aduserauth(userid,menuid,"
+            mInsertSql = "Insert Into aduserauth(userid,menuid,"
             mInsertSql = mInsertSql & "alowview,alowadd,alowedt,alowdel,alowprnt,alowchck,alowexport,alowemail,alowapprove,"
             mInsertSql = mInsertSql & "iscancel,updtuser,updtdttm) "
             mInsertSql = mInsertSql & "values('" & userid.Text & "',"
@@ -283,13 +280,11 @@ Partial Public Class ADUserMang
         Me.Close()
     End Sub
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
-        Dim mFoundId As String = ""
-        mFoundId = HelpShow("userid", Me.Name, "", "userid")
+        Dim mFoundId As String = HelpShow("userid", Me.Name, "", "userid")
         If Len(Trim(mFoundId)) = 0 Then Exit Sub
         userid.Text = mFoundId
         AddMode = vbEmpty
         InitReco()
-        Return
     End Sub
 
 End Class

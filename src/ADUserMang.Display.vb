@@ -8,7 +8,7 @@ Partial Public Class ADUserMang
         Dim key As Keys = CType(msg.WParam.ToInt32(), Keys)
 
         If key = Keys.Enter Then
-            Dim ctrlType As String = Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+            Dim ctrlType As String = Me.ActiveControl.GetType.Name.Trim.ToUpper
             If ctrlType = "NumericUpDown".ToUpper Then
                 SendKeys.Send("{tab}")
                 Return True
@@ -44,16 +44,16 @@ Partial Public Class ADUserMang
         Dim mTitle, mVersion As String
         mVersion = "" : mTitle = Me.GetType.Assembly.GetName.Name : mTitle = mTitle & ".dll"
         If System.IO.File.Exists(sComponentPath & "\" & mTitle) Then
-            Dim myFileVersionInfo As Object = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & mTitle)
+            Dim myFileVersionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & mTitle)
             mVersion = myFileVersionInfo.FileVersion.ToString()
         End If
         Dim mDB As DataTable
         Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ")" & " Ver. " & mVersion
 
-        AlowAdd = CBool(Mid$(sAccess, 1, 1) = "1")
-        AlowEdt = CBool(Mid$(sAccess, 2, 1) = "1")
-        AlowDel = CBool(Mid$(sAccess, 3, 1) = "1")
-        AlowPrnt = CBool(Mid$(sAccess, 4, 1) = "1")
+        AlowAdd = Mid$(sAccess, 1, 1) = "1"
+        AlowEdt = Mid$(sAccess, 2, 1) = "1"
+        AlowDel = Mid$(sAccess, 3, 1) = "1"
+        AlowPrnt = Mid$(sAccess, 4, 1) = "1"
 
         ActiInit = VariantType.Empty
         CurRec = VariantType.Empty
@@ -97,7 +97,6 @@ Partial Public Class ADUserMang
     End Sub
 
     Private Sub RefrRows()
-        Dim ii As Integer
         userid.Text = ""
         Dim rsGet As DataTable = GetADUsers("")
         If rsGet.Rows.Count < 1 Then Exit Sub
@@ -106,7 +105,6 @@ Partial Public Class ADUserMang
         End If
     End Sub
     Private Sub InitReco()
-        Dim ii As Integer
         If AddMode = VariantType.Empty Then
 
             CurRec = VariantType.Empty : AddMode = VariantType.Empty
@@ -121,7 +119,7 @@ Partial Public Class ADUserMang
     Private Sub RefrForm()
         Dim rsGet As DataTable
         Dim mDBName As String
-        Dim ii, rCnt, jj, dbsel, cnt As Integer
+        Dim ii, jj As Integer
         If AddMode = VariantType.Empty Or AddMode = VariantType.Null And CurRec = VariantType.Empty Then
             isCancel.Visible = False : islocked.Visible = False
             username.Text = "" : userpwd.Text = 1 : emailid.Text = 0
@@ -253,7 +251,6 @@ Partial Public Class ADUserMang
     End Sub
 
     Private Sub ActiForm()
-        Dim ii As Integer
         ButtRefr()
         bdateentry.Enabled = AddMode >= 1
         noofbdays.ReadOnly = AddMode < 1

@@ -332,7 +332,7 @@ Partial Public Class ADUserMang
     ''' </summary>
     Private Sub cmdhtmlprvw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrnt.Click
         Dim htmlrpt As ShowHTMLRpt
-        Dim htmlstr As String = ""
+        Dim htmlstr As String
         Me.Cursor = Cursors.Default
         htmlstr = ConvertToHtmlFile()
         Me.Cursor = Cursors.Default
@@ -347,7 +347,6 @@ Partial Public Class ADUserMang
     ''' Writes the user id, name and e-mail blocks first, then one table row per grid row.
     ''' </summary>
     Private Function ConvertToHtmlFile() As String
-        Dim htmlstr As String = ""
         Dim sbhtml As New System.Text.StringBuilder()
         Dim ColList As String
         Dim rightAlignList As String
@@ -396,11 +395,9 @@ Partial Public Class ADUserMang
         sbhtml.Append("</table>")
         sbhtml.Append("<br />")
         sbhtml.Append("<br />")
-        ColList = ""
         ' Membership is tested with String.Contains on the upper-cased column name. This is a
         ' substring test, so any name found inside this list also matches.
         ColList = "ROWID,MENUID,MENUDESC,ALOWVIEW,ALOWADD,ALOWEDT,ALOWDEL,ALOWPRNT,ALOWEXPORT,ALOWEMAIL,ALOWAPPROVE"
-        rightAlignList = ""
         ' Cells in columns from this list are right-aligned. Other listed columns, menuid and
         ' menudesc, are left-aligned.
         rightAlignList = "ROWID,ALOWVIEW,ALOWADD,ALOWEDT,ALOWDEL,ALOWPRNT,ALOWEXPORT,ALOWEMAIL,ALOWAPPROVE"
@@ -461,8 +458,7 @@ Partial Public Class ADUserMang
         sbhtml.Append("<br />")
         sbhtml.Append("</body>")
         sbhtml.Append("</html>")
-        htmlstr = sbhtml.ToString
-        Return htmlstr
+        Return sbhtml.ToString
     End Function
 
     Private Sub sperdesc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sperdesc.SelectedIndexChanged

@@ -109,7 +109,6 @@ Module CommModule
 
     Public Function GetElement(ByVal m_string As String, ByVal m_elementfm As String, ByVal m_elementto As String) As String
         Dim mlength As Decimal, mstart As Decimal, mend As Decimal
-        Dim mselect As String
 
         '//Extract Starting/Validate Position of Element.........
         GetElement = ""
@@ -118,20 +117,15 @@ Module CommModule
         If Len(Trim(m_string)) <= Len(Trim(m_elementfm)) Then Exit Function
 
         If (UCase(m_string).Contains(UCase(m_elementfm))) Then
-            mstart = 0
             mstart = m_string.ToUpper.IndexOf(UCase(m_elementfm))
             mstart = mstart + Len(m_elementfm) + 1
 
-            mend = 0
             mend = m_string.ToUpper.IndexOf(UCase(m_elementto))
 
             '//Extract Length of Required Element.....
-            mlength = 0
             mlength = mend - mstart + 1
             If mend >= mstart Then
-                mselect = ""
-                mselect = Mid(m_string, mstart, mlength)
-                Return mselect
+                Return Mid(m_string, mstart, mlength)
             Else
                 Return ""
             End If

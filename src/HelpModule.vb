@@ -259,7 +259,6 @@ Module HelpModule
             helpForm.ShowDialog()
             helpForm.Dispose()
         End If
-        RetValu = sHelpSele
         ' sHelpSele is True only when a value was picked in the dialog. Otherwise the caller's
         ' value comes back.
         If sHelpSele = True Then

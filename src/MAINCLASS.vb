@@ -14,8 +14,6 @@ Public Class MAINCLASS
     ''' that point.
     ''' </summary>
     Public Function CallObject(ByVal s_objtag As Object) As Object
-        Dim bRet As String
-        bRet = Nothing
         sErrMsg = ""
         sisCallObj = True
         Para2Var(s_objtag)
@@ -24,15 +22,12 @@ Public Class MAINCLASS
         With frmObj
             .Show()
         End With
-        bRet = sErrMsg
-        Return bRet
+        Return sErrMsg
     End Function
     ''' <summary>
     ''' Same setup as CallObject, but the form is returned unshown and the caller must display it.
     ''' </summary>
     Public Function CallForm(ByVal s_objtag As Object) As Form
-        Dim bRet As String
-        bRet = Nothing
         sErrMsg = ""
         sisCallObj = True
         Para2Var(s_objtag)

@@ -130,7 +130,7 @@ Partial Public Class ADUserMang
             ReportLimitDays.Text = 0
             editsaledisc.Checked = False : editsalerate.Checked = False
 
-            If CurRec <= 0 Then
+            If CurRec <= VariantType.Empty Then
                 If AddMode = VariantType.Null Then userid.Text = ""
             Else
                 mQuery = "select * from adusers where userid='" & Replace(Replace(Trim(userid.Text), "\", "\\"), "'", "''") & "' "
@@ -252,28 +252,28 @@ Partial Public Class ADUserMang
 
     Private Sub ActiForm()
         ButtRefr()
-        bdateentry.Enabled = AddMode >= 1
-        noofbdays.ReadOnly = AddMode < 1
-        BView.Enabled = AddMode >= 1
-        BAdd.Enabled = AddMode >= 1
-        BEdt.Enabled = AddMode >= 1
-        BDel.Enabled = AddMode >= 1
-        BPrnt.Enabled = AddMode >= 1
-        BExport.Enabled = AddMode >= 1
-        BeMail.Enabled = AddMode >= 1
-        BApprove.Enabled = AddMode >= 1
-        brandesc.Enabled = AddMode >= 1
-        defaultmodule.Enabled = AddMode >= 1
-        SalesPers.Enabled = AddMode >= 1
-        sperdesc.Enabled = AddMode >= 1 And SalesPers.Checked = True
-        dashboardalow.Enabled = AddMode >= 1
-        DBList.Enabled = AddMode >= 1 And dashboardalow.Checked = True
-        DBLimitBranCode.Enabled = AddMode >= 1
-        DBLimitUserId.Enabled = AddMode >= 1
-        restrictedaccts.Enabled = AddMode >= 1
-        ReportLimitDays.ReadOnly = AddMode < 1
-        editsaledisc.Enabled = AddMode >= 1
-        editsalerate.Enabled = AddMode >= 1
+        bdateentry.Enabled = AddMode >= VariantType.Null
+        noofbdays.ReadOnly = AddMode < VariantType.Null
+        BView.Enabled = AddMode >= VariantType.Null
+        BAdd.Enabled = AddMode >= VariantType.Null
+        BEdt.Enabled = AddMode >= VariantType.Null
+        BDel.Enabled = AddMode >= VariantType.Null
+        BPrnt.Enabled = AddMode >= VariantType.Null
+        BExport.Enabled = AddMode >= VariantType.Null
+        BeMail.Enabled = AddMode >= VariantType.Null
+        BApprove.Enabled = AddMode >= VariantType.Null
+        brandesc.Enabled = AddMode >= VariantType.Null
+        defaultmodule.Enabled = AddMode >= VariantType.Null
+        SalesPers.Enabled = AddMode >= VariantType.Null
+        sperdesc.Enabled = AddMode >= VariantType.Null And SalesPers.Checked = True
+        dashboardalow.Enabled = AddMode >= VariantType.Null
+        DBList.Enabled = AddMode >= VariantType.Null And dashboardalow.Checked = True
+        DBLimitBranCode.Enabled = AddMode >= VariantType.Null
+        DBLimitUserId.Enabled = AddMode >= VariantType.Null
+        restrictedaccts.Enabled = AddMode >= VariantType.Null
+        ReportLimitDays.ReadOnly = AddMode < VariantType.Null
+        editsaledisc.Enabled = AddMode >= VariantType.Null
+        editsalerate.Enabled = AddMode >= VariantType.Null
         If AddMode = VariantType.Empty Then
             userid.ReadOnly = True : username.ReadOnly = True : userpwd.ReadOnly = True
             emailid.ReadOnly = True : usertype.Enabled = False : Inactive.Enabled = False
@@ -284,7 +284,7 @@ Partial Public Class ADUserMang
             emailid.ReadOnly = False : usertype.Enabled = True : Inactive.Enabled = True
             DataGridView1.ReadOnly = False
 
-            userid.Enabled = True : userid.ReadOnly = CurRec >= 1
+            userid.Enabled = True : userid.ReadOnly = CurRec >= VariantType.Null
             If userid.ReadOnly = False Then userid.Focus() Else username.Focus()
         End If
 

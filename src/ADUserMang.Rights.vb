@@ -162,8 +162,6 @@ Partial Public Class ADUserMang
         With DataGridView1
             .AllowUserToAddRows = False
             .AllowUserToDeleteRows = False
-            ' With auto-generation off, only the columns added here are shown, and they bind by
-            ' DataPropertyName.
             .AutoGenerateColumns = False
             .AllowUserToResizeColumns = True
             ' Clearing first lets this run on every reload without duplicating columns.
@@ -199,7 +197,6 @@ Partial Public Class ADUserMang
         mQuery = mQuery + "and (b.iscancel is null or b.iscancel<=0) "
         mQuery = mQuery + "and (b.submenu is null or b.submenu<=0) "
         mQuery = mQuery + "and (b.notshow is null or b.notshow<=0) "
-        ' Doubling quotes keeps the id inside the SQL literal, so ab'c becomes 'ab''c'.
         mQuery = mQuery + "and a.userid='" & Replace(userid.Text, "'", "''") & "' "
         mQuery = mQuery + "union all "
         mQuery = mQuery + "select a.menuid,a.menudesc,0,0,0,0,0,0,0,0 "
@@ -234,7 +231,6 @@ Partial Public Class ADUserMang
     Private Sub BView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BView.Click
         Dim I As Integer
         For I = 0 To DataGridView1.Rows.Count - 1
-            ' Writing to the cell goes through the binding into dtTable.
             DataGridView1.Rows(I).Cells("alowview").Value = 1
         Next
     End Sub
@@ -301,7 +297,6 @@ Partial Public Class ADUserMang
             isCancel.Visible = False
             islocked.Visible = False
             username.Text = ""
-            ' The numbers are converted to the strings "1" and "0".
             userpwd.Text = 1
             emailid.Text = 0
             usertype.Checked = False
@@ -462,7 +457,6 @@ Partial Public Class ADUserMang
     End Function
 
     Private Sub sperdesc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sperdesc.SelectedIndexChanged
-        ' The code is taken from SelectedValue, so it follows the combo's ValueMember.
         spercode.Text = sperdesc.SelectedValue
     End Sub
 

@@ -35,10 +35,6 @@ Public Class CalendarCell
         End Get
     End Property
 
-    ''' <summary>
-    ''' This is evaluated on each call, so the default is the moment editing starts, not the moment
-    ''' the column was created.
-    ''' </summary>
     Public Overrides ReadOnly Property DefaultNewRowValue() As Object
         Get
             ' Use the current date and time as the default value.

@@ -6,8 +6,6 @@ Imports System.Windows.Forms
 Public Class CalendarColumn
     Inherits DataGridViewColumn
     Public Sub New()
-        ' The CalendarCell passed here becomes the template, so every cell in the column is a
-        ' CalendarCell.
         MyBase.New(New CalendarCell())
     End Sub
 

@@ -60,8 +60,6 @@ Module HelpModule
                     sHelpCond1 = "(iscancel is null or iscancel<=0) "
                 Else
                     sHelpQuery = "select a.brancode,a.brandesc from adbranches a inner join aduserbrans b on b.brancode=a.brancode "
-                    ' Doubling single quotes keeps the user id inside one SQL string literal.
-                    ' For example, O'Neil becomes 'O''Neil'.
                     sHelpCond1 = "b.userid='" & Replace(sUserId, "'", "''") & "' "
                 End If
                 sHelpCond2 = ""
@@ -82,9 +80,6 @@ Module HelpModule
                 sHelpCond2 = ""
                 sHelpOrder = "username"
                 sHelpColName = "username"
-                ' For example, this produces "select userid,username,emailid from adusers
-                ' where (iscancel is null or iscancel<=0)   order by username", with the extra
-                ' spaces coming from the empty sHelpCond2.
                 sHelpRSet = sHelpQuery & "where " & sHelpCond1 & " " & sHelpCond2 & " order by " & sHelpOrder
 
             Case "PRTYCODE"
@@ -128,8 +123,6 @@ Module HelpModule
                 sHelpColWidth = "20,60,"
                 sHelpCol = 0
                 sHelpDescCol = 1
-                ' distinct merges rows that repeat the same ticketno, passname and sector into
-                ' one entry.
                 sHelpQuery = "select distinct ticketno,passname,sector from glmast "
                 ' Rows with a null ticket number are left out, so no blank entry shows in the
                 ' list.
@@ -146,8 +139,6 @@ Module HelpModule
                 sHelpColWidth = "20,60,"
                 sHelpCol = 0
                 sHelpDescCol = 1
-                ' distinct applies to all four columns. The same passport with differing names
-                ' or nationality still appears once per variant.
                 sHelpQuery = "select distinct passportno,passname,passfather,nationality from glmast "
                 sHelpCond1 = "(iscancel is null or iscancel<=0) and (passportno is not null) "
                 sHelpCond1 = sHelpCond1 & "and brancode=" & sBranCode & " "
@@ -164,8 +155,6 @@ Module HelpModule
                 sHelpDescCol = 1
                 sHelpQuery = "select acctcode,acctdesc from glaccts "
                 sHelpCond1 = "(iscancel is null or iscancel<=0) and (inactive is null or inactive<=0) and ctrldetl=2 "
-                ' The IN list matches whole strings exactly, so each type name must equal the
-                ' stored accttype.
                 sHelpCond1 += "and accttype in('CUSTOMERS','PARTIES','ACCOUNTS RECEIVABLES') "
                 sHelpCond1 = sHelpCond1 & "and brancode=" & sBranCode & " "
                 sHelpCond2 = ""
@@ -212,8 +201,6 @@ Module HelpModule
                 sHelpQuery = "select acctcode,acctdesc from glaccts "
                 sHelpCond1 = "(iscancel is null or iscancel<=0) and (inactive is null or inactive<=0) and ctrldetl=2 "
                 sHelpCond1 = sHelpCond1 & "and brancode=" & sBranCode & " "
-                ' LIKE with % on both sides matches CASH or BANK anywhere in accttype. Cash,
-                ' bank and petty cash lookups all share this filter.
                 sHelpCond1 += "and (accttype like '%CASH%' or accttype like '%BANK%') "
                 sHelpCond2 = ""
                 sHelpOrder = "acctdesc"

@@ -36,9 +36,6 @@ Public Class MAINCLASS
         Return frmObj
     End Function
 
-    ''' <summary>
-    ''' These values are shared, so there is one copy per process, visible to every instance.
-    ''' </summary>
     Private Shared v_constring As String
     Public Shared Property Set_constring() As String
         Get

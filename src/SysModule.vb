@@ -58,8 +58,6 @@ Module SysModule
     Public Sub InitSetup()
 
         sSuperUserpwd = "SUPERUSER_PASSWORD"
-        ' CurrentDirectory is the process working directory, so this base path depends on how
-        ' the program was launched.
         sStartupPath = Trim(My.Computer.FileSystem.CurrentDirectory)
 
         ' The default folder is created before it can be needed, so the fallback below always
